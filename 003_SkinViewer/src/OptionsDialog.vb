@@ -145,7 +145,7 @@ Public Class OptionsDialog
             ' Disposing releases the lock GDI+ keeps on the file while the Bitmap is alive.
             image.Dispose()
             ' The folder is remembered for the next Browse even when the image was rejected.
-            folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf("\"))
+            folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End If
         fileOpen.Dispose()
     End Sub
@@ -162,7 +162,7 @@ Public Class OptionsDialog
                 MessageBox.Show(language.OptionsBackgroundsBrowseError, language.OptionsBackgroundsBrowseErrorTitle)
             End If
             image.Dispose()
-            folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf("\"))
+            folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End If
         fileOpen.Dispose()
     End Sub
@@ -179,7 +179,7 @@ Public Class OptionsDialog
                 MessageBox.Show(language.OptionsBackgroundsBrowseError, language.OptionsBackgroundsBrowseErrorTitle)
             End If
             image.Dispose()
-            folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf("\"))
+            folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End If
         fileOpen.Dispose()
     End Sub

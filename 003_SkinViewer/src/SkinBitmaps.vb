@@ -413,7 +413,7 @@ Public Class SkinBitmaps
             ' neither exists, the For counter ends at extensions.Length and the previous image
             ' for this number is kept.
             For i = 0 To extensions.Length - 1
-                If (File.Exists(folder + "\" + filename + extensions(i))) Then Exit For
+                If (File.Exists(folder + IO.Path.DirectorySeparatorChar + filename + extensions(i))) Then Exit For
             Next
             If (i < extensions.Length) Then
                 ' GetBitmap hands back a copy, so the Dispose below acts on that copy. The
@@ -426,7 +426,7 @@ Public Class SkinBitmaps
                 ' Copying into a second Bitmap and disposing the one read from disk releases
                 ' the file. GDI+ keeps a file open for as long as a Bitmap built from its path
                 ' lives.
-                bmp = New Bitmap(folder + "\" + filename + extensions(i))
+                bmp = New Bitmap(folder + IO.Path.DirectorySeparatorChar + filename + extensions(i))
                 hashtable.Add(tobe, New Bitmap(bmp))
                 bmp.Dispose()
             End If
@@ -1242,9 +1242,9 @@ Public Class SkinBitmaps
             ' The comparison is case-sensitive. Any extension other than exactly ".png" or
             ' ".bmp" writes nothing and reports nothing. Existing files are overwritten.
             If (extension.Equals(".png")) Then
-                bmp.Save(folder + "\" + file + extension, Imaging.ImageFormat.Png)
+                bmp.Save(folder + IO.Path.DirectorySeparatorChar + file + extension, Imaging.ImageFormat.Png)
             ElseIf (extension.Equals(".bmp")) Then
-                bmp.Save(folder + "\" + file + extension, Imaging.ImageFormat.Bmp)
+                bmp.Save(folder + IO.Path.DirectorySeparatorChar + file + extension, Imaging.ImageFormat.Bmp)
             End If
         Next
     End Sub

@@ -429,7 +429,7 @@ Public Class SkinViewer
                 End If
             End If
             'save folder for future export or save operations
-            folderName = imageDialog.FileName.Substring(0, imageDialog.FileName.LastIndexOf("\"))
+            folderName = imageDialog.FileName.Substring(0, imageDialog.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End If
 
         imageDialog.Dispose()
@@ -483,7 +483,7 @@ Public Class SkinViewer
             filestr.Close()
             ' 2 marks a resource load; the checks in this form only test loaded > 0.
             loaded = 2
-            folderName = resourceDialog.FileName.Substring(0, resourceDialog.FileName.LastIndexOf("\"))
+            folderName = resourceDialog.FileName.Substring(0, resourceDialog.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
             imageFolder = folderName
             'change cursor back to default
             Cursor.Current = Cursors.Default

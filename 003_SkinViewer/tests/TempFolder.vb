@@ -1,0 +1,9 @@
+Module TempFolder
+
+    Function Create() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath, "skinviewer-tests-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+End Module
