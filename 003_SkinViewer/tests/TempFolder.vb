@@ -1,3 +1,6 @@
+' libgdiplus crashes when two threads draw text at once, and every skin test draws the screens' texts.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 Module TempFolder
 
     Function Create() As String
