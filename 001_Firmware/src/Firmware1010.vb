@@ -8,7 +8,7 @@ Public Class Firmware1010
     ''' numbers has 170 slots, and the constructor writes 13+10+73+40+15+15+4 = 170 values. Widening
     ''' a range without raising the bound throws IndexOutOfRangeException.
     ''' </summary>
-    Dim numbers(0 To 169), numbers2(0 To 33) As Integer
+    Dim numbers(0 To 169), numbers2(0 To 32) As Integer
 
     Public Sub New()
         ' i is the next free slot and carries across all the loops. The ranges land one after

@@ -8,7 +8,7 @@ Public Class Firmware10103Dane
     ''' numbers has 170 slots, and the constructor writes 13+10+73+40+15+15+4 = 170 values. A longer
     ''' range without a larger bound throws IndexOutOfRangeException.
     ''' </summary>
-    Dim numbers(0 To 169), numbers2(0 To 33) As Integer
+    Dim numbers(0 To 169), numbers2(0 To 32) As Integer
 
     Public Sub New()
         ' i is the next free slot and is shared by every loop, so the ranges are stored back to
@@ -128,7 +128,7 @@ Public Class Firmware10103Dane
     End Function
     Public Function GetImageStereoNumber() As Integer Implements IFirmware.GetImageStereoNumber
 
-        Return 367
+        Return 369
     End Function
     Public Function GetImageRadioNumber() As Integer Implements IFirmware.GetImageRadioNumber
 
@@ -197,7 +197,7 @@ Public Class Firmware10103Dane
             misc(j) = i
             j += 1
         Next
-        ' 370 is written singly because 369 is not listed here and 371 is the radio picture.
+        ' 370 lies between stereo 369 and radio 371, so it is written on its own.
         misc(j) = 370
         j += 1
         For i = 380 To 399

@@ -8,7 +8,7 @@ Public Class Firmware2001
     ''' numbers has 172 slots, and the constructor writes 13+11+74+40+15+15+4 = 172 values. Widening
     ''' a range without raising the bound throws IndexOutOfRangeException.
     ''' </summary>
-    Dim numbers(0 To 171), numbers2(0 To 33) As Integer
+    Dim numbers(0 To 171), numbers2(0 To 32) As Integer
 
     Public Sub New()
         ' i is the next free slot and carries through all the loops, so the ranges are stored

@@ -8,7 +8,7 @@ Public Class Firmware2002
     ''' numbers has 180 slots, and the constructor writes 13+19+74+40+15+15+4 = 180 values. Any
     ''' longer range needs a larger bound, or an IndexOutOfRangeException is thrown.
     ''' </summary>
-    Dim numbers(0 To 179), numbers2(0 To 33) As Integer
+    Dim numbers(0 To 179), numbers2(0 To 32) As Integer
 
     Public Sub New()
         ' i is the next free slot and is shared by all the loops, so the ranges are laid down back

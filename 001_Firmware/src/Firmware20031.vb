@@ -17,7 +17,7 @@ Public Class Firmware20031
     ''' Every value here is also in numbers: lock, play, repeat, shuffle, speaker, the radio images
     ''' from 377 to 397, then 399 and 400. Image 398 is not included.
     ''' </summary>
-    Private numbers2(33) As Integer
+    Private numbers2(32) As Integer
 
     Public Sub New()
         ' One counter walks both arrays and is reset before numbers2 is filled.
@@ -228,7 +228,7 @@ Public Class Firmware20031
     ''' 43 and 44.
     ''' </summary>
     Public Function GetImageSideScrollBarsBackgroundNumbers() As Integer()
-        Dim tmp(5) As Integer 'off, on, random, repeat, dynamic bass boost
+        Dim tmp(4) As Integer 'off, on, random, repeat, dynamic bass boost
         tmp(0) = 37
         tmp(1) = 39
         tmp(2) = 41
@@ -245,7 +245,7 @@ Public Class Firmware20031
     End Function
 
     Public Function GetImageSideScrollBarsForegroundNumbers() As Integer()
-        Dim tmp(5) As Integer 'off, on, random, repeat, dynamic bass boost
+        Dim tmp(4) As Integer 'off, on, random, repeat, dynamic bass boost
         tmp(0) = 38
         tmp(1) = 40
         tmp(2) = 42
@@ -289,7 +289,7 @@ Public Class Firmware20031
     End Function
 
     Public Function GetImageHourGlasses() As Integer()
-        Dim tmp(8) As Integer
+        Dim tmp(7) As Integer
         tmp(0) = 29
         tmp(1) = 30
         tmp(2) = 31
@@ -306,7 +306,7 @@ Public Class Firmware20031
     End Function
 
     Public Function GetHorizontalMenuBars() As Integer()
-        Dim tmp(2) As Integer
+        Dim tmp(1) As Integer
         tmp(0) = 475
         tmp(1) = 476
         Return tmp

@@ -17,7 +17,7 @@ Public Class Firmware20032
     ''' Every value here is also in numbers: 348, 356 - 364, 377 - 397, 399 - 400. Image 398 is not
     ''' included.
     ''' </summary>
-    Private numbers2(33) As Integer
+    Private numbers2(32) As Integer
 
     Public Sub New()
         ' Shared by both fill passes; it is reset before numbers2.
@@ -221,7 +221,7 @@ Public Class Firmware20032
     ''' 2) is 41 and 42.
     ''' </summary>
     Public Function GetImageSideScrollBarsBackgroundNumbers() As Integer()
-        Dim tmp(5) As Integer 'off, on, random, repeat, dynamic bass boost
+        Dim tmp(4) As Integer 'off, on, random, repeat, dynamic bass boost
         tmp(0) = 37
         tmp(1) = 39
         tmp(2) = 41
@@ -235,7 +235,7 @@ Public Class Firmware20032
     End Function
 
     Public Function GetImageSideScrollBarsForegroundNumbers() As Integer()
-        Dim tmp(5) As Integer 'off, on, random, repeat, dynamic bass boost
+        Dim tmp(4) As Integer 'off, on, random, repeat, dynamic bass boost
         tmp(0) = 38
         tmp(1) = 40
         tmp(2) = 42
@@ -275,7 +275,7 @@ Public Class Firmware20032
     End Function
 
     Public Function GetImageHourGlasses() As Integer()
-        Dim tmp(8) As Integer
+        Dim tmp(7) As Integer
         tmp(0) = 29
         tmp(1) = 30
         tmp(2) = 31
@@ -292,7 +292,7 @@ Public Class Firmware20032
     End Function
 
     Public Function GetHorizontalMenuBars() As Integer()
-        Dim tmp(2) As Integer
+        Dim tmp(1) As Integer
         tmp(0) = 475
         tmp(1) = 476
         Return tmp

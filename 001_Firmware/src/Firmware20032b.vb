@@ -18,7 +18,7 @@ Public Class Firmware20032b
     ''' Every value is also in numbers; each is one above the 2.003.2 set: 349, 357 - 365, 378 -
     ''' 398, 400 - 401.
     ''' </summary>
-    Private numbers2(33) As Integer
+    Private numbers2(32) As Integer
 
     Public Sub New()
         ' Shared by both fill passes; it is reset before numbers2.
@@ -222,7 +222,7 @@ Public Class Firmware20032b
     ''' and 38 + 2k.
     ''' </summary>
     Public Function GetImageSideScrollBarsBackgroundNumbers() As Integer()
-        Dim tmp(5) As Integer 'off, on, random, repeat, dynamic bass boost
+        Dim tmp(4) As Integer 'off, on, random, repeat, dynamic bass boost
         tmp(0) = 37
         tmp(1) = 39
         tmp(2) = 41
@@ -236,7 +236,7 @@ Public Class Firmware20032b
     End Function
 
     Public Function GetImageSideScrollBarsForegroundNumbers() As Integer()
-        Dim tmp(5) As Integer 'off, on, random, repeat, dynamic bass boost
+        Dim tmp(4) As Integer 'off, on, random, repeat, dynamic bass boost
         tmp(0) = 38
         tmp(1) = 40
         tmp(2) = 42
@@ -276,7 +276,7 @@ Public Class Firmware20032b
     End Function
 
     Public Function GetImageHourGlasses() As Integer()
-        Dim tmp(8) As Integer
+        Dim tmp(7) As Integer
         tmp(0) = 29
         tmp(1) = 30
         tmp(2) = 31
@@ -293,7 +293,7 @@ Public Class Firmware20032b
     End Function
 
     Public Function GetHorizontalMenuBars() As Integer()
-        Dim tmp(2) As Integer
+        Dim tmp(1) As Integer
         tmp(0) = 476
         tmp(1) = 477
         Return tmp

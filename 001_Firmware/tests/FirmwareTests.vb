@@ -35,4 +35,16 @@ Public Class FirmwareTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' The stereo picture follows the last frequency picture, and the text-coloured table has no
+    ''' unfilled slot: picture 0 is a boot picture, never recoloured.
+    ''' </summary>
+    <Fact>
+    Public Sub StereoAndTextColouredNumbersAreTheScreensPictures()
+        For Each fw As IFirmware In Releases()
+            Assert.Equal(fw.GetImageFrequencyNumbers.Last + 1, fw.GetImageStereoNumber)
+            Assert.DoesNotContain(0, fw.GetNumbersTextColored)
+        Next
+    End Sub
+
 End Class
