@@ -138,6 +138,9 @@ namespace IcE.EditorLib
 			// relative to the end of that table.
 			int firstLangEndIndex = (LanguageLen + 1) * 2 + firstLangStart;
 			int RusslianLangEndIndex = (LanguageLen + 1) * 2 + RusslianLangStart;
+			// Offsets past the end of the entry cannot belong to a text entry.
+			if(firstLangEndIndex > data.Length || RusslianLangEndIndex > data.Length)
+				return false;
 			//如果最后两个字节是0的话，就认为是文本节点
 			if(data[firstLangEndIndex - 2] == 0 && data[firstLangEndIndex-1] == 0
 				&& data[RusslianLangEndIndex - 2] == 0 && data[RusslianLangEndIndex-1] == 0)

@@ -70,11 +70,14 @@ public class ResourceTests
     [Fact]
     public void EntriesLoadIntoTheirNodeKinds()
     {
-        Resource resource = Load(BuildResource(Picture(1, 1, Color.Red), Text("one", "two", "three"), Binary));
+        // Bytes 4-7 of the last entry read as text offsets far past its end.
+        byte[] farOffsets = { 1, 2, 3, 4, 0xFF, 0xFF, 0xFF, 0xFF, 9, 9 };
+        Resource resource = Load(BuildResource(Picture(1, 1, Color.Red), Text("one", "two", "three"), Binary, farOffsets));
 
         Assert.IsType<PicNode>(resource[0]);
         Assert.Equal(new[] { "one", "two", "three" }, ((TextNode)resource[1]).LangsString);
         Assert.Equal(Binary, Assert.IsType<BinNode>(resource[2]).NodeData);
+        Assert.Equal(farOffsets, Assert.IsType<BinNode>(resource[3]).NodeData);
     }
 
     [Fact]
