@@ -16,7 +16,7 @@ Public Class Language
             Throw New System.Exception("SkinViewer could not find language files in the ""lang\"" directory")
         End If
         languages = New Hashtable
-        ' Every file in the folder is treated as a language file, whatever its extension.
+        ' Every file in the folder is read as a language file, whatever its extension.
         files = IO.Directory.GetFiles(settings.GetDefaultFolder & "\lang")
         ' An empty folder is refused as well, since Read needs a file to load.
         If files.Length = 0 Then
@@ -29,14 +29,17 @@ Public Class Language
             ' With no resolver, DTDs and external entities named in the file are not fetched.
             reader.XmlResolver = Nothing
             ' Stops at the first node named "language". Its first attribute is taken as the
-            ' display name of the language.
+            ' display name of the language. A file without one is not offered.
             While Not (reader.Name = "language")
-                reader.Read()
+                If Not reader.Read() Then Exit While
             End While
-            reader.MoveToNextAttribute()
-            ' Keys are language names and values are full file paths. If two files give the same
-            ' name, Add throws and the constructor fails.
-            languages.Add(reader.Value, file)
+            If reader.Name = "language" Then
+                reader.MoveToNextAttribute()
+                ' Keys are language names and values are full file paths. If two files give the
+                ' same name, Add throws and the constructor fails.
+                languages.Add(reader.Value, file)
+            End If
+            reader.Close()
         Next
     End Sub
 
@@ -448,6 +451,7 @@ Public Class Language
         End While
         MiscStatusBar = reader.Value
         reader.Read()
+        reader.Close()
 
     End Sub
 

@@ -134,16 +134,20 @@ Public Class OptionsDialog
         fileOpen.Filter = language.OptionsBackgroundsBrowseExtension & " (JPEG, PNG, BMP)|*.jpg;*.png;*.bmp"
         fileOpen.InitialDirectory = folderName
         If Windows.Forms.DialogResult.OK = fileOpen.ShowDialog() Then
-            Dim image As New Drawing.Bitmap(fileOpen.FileName)
-            ' Only images of exactly 320×240 are accepted; a file that GDI+ cannot read throws
-            ' from the Bitmap constructor instead of reaching this check.
-            If image.Width = 320 And image.Height = 240 Then
-                MusicBgTextBox.Text = fileOpen.FileName
-            Else
+            Try
+                Dim image As New Drawing.Bitmap(fileOpen.FileName)
+                ' Only images of exactly 320×240 are accepted; a file that GDI+ cannot read is
+                ' refused with the same message.
+                If image.Width = 320 And image.Height = 240 Then
+                    MusicBgTextBox.Text = fileOpen.FileName
+                Else
+                    MessageBox.Show(language.OptionsBackgroundsBrowseError, language.OptionsBackgroundsBrowseErrorTitle)
+                End If
+                ' Disposing releases the lock GDI+ keeps on the file while the Bitmap is alive.
+                image.Dispose()
+            Catch ex As ArgumentException
                 MessageBox.Show(language.OptionsBackgroundsBrowseError, language.OptionsBackgroundsBrowseErrorTitle)
-            End If
-            ' Disposing releases the lock GDI+ keeps on the file while the Bitmap is alive.
-            image.Dispose()
+            End Try
             ' The folder is remembered for the next Browse even when the image was rejected.
             folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End If
@@ -155,13 +159,17 @@ Public Class OptionsDialog
         fileOpen.Filter = language.OptionsBackgroundsBrowseExtension & " (JPEG, PNG, BMP)|*.jpg;*.png;*.bmp"
         fileOpen.InitialDirectory = folderName
         If Windows.Forms.DialogResult.OK = fileOpen.ShowDialog() Then
-            Dim image As New Drawing.Bitmap(fileOpen.FileName)
-            If image.Width = 320 And image.Height = 240 Then
-                RadioBgTextBox.Text = fileOpen.FileName
-            Else
+            Try
+                Dim image As New Drawing.Bitmap(fileOpen.FileName)
+                If image.Width = 320 And image.Height = 240 Then
+                    RadioBgTextBox.Text = fileOpen.FileName
+                Else
+                    MessageBox.Show(language.OptionsBackgroundsBrowseError, language.OptionsBackgroundsBrowseErrorTitle)
+                End If
+                image.Dispose()
+            Catch ex As ArgumentException
                 MessageBox.Show(language.OptionsBackgroundsBrowseError, language.OptionsBackgroundsBrowseErrorTitle)
-            End If
-            image.Dispose()
+            End Try
             folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End If
         fileOpen.Dispose()
@@ -172,13 +180,17 @@ Public Class OptionsDialog
         fileOpen.Filter = language.OptionsBackgroundsBrowseExtension & " (JPEG, PNG, BMP)|*.jpg;*.png;*.bmp"
         fileOpen.InitialDirectory = folderName
         If Windows.Forms.DialogResult.OK = fileOpen.ShowDialog() Then
-            Dim image As New Drawing.Bitmap(fileOpen.FileName)
-            If image.Width = 320 And image.Height = 240 Then
-                RecordBgTextBox.Text = fileOpen.FileName
-            Else
+            Try
+                Dim image As New Drawing.Bitmap(fileOpen.FileName)
+                If image.Width = 320 And image.Height = 240 Then
+                    RecordBgTextBox.Text = fileOpen.FileName
+                Else
+                    MessageBox.Show(language.OptionsBackgroundsBrowseError, language.OptionsBackgroundsBrowseErrorTitle)
+                End If
+                image.Dispose()
+            Catch ex As ArgumentException
                 MessageBox.Show(language.OptionsBackgroundsBrowseError, language.OptionsBackgroundsBrowseErrorTitle)
-            End If
-            image.Dispose()
+            End Try
             folderName = fileOpen.FileName.Substring(0, fileOpen.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End If
         fileOpen.Dispose()

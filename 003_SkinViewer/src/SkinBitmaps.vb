@@ -267,10 +267,15 @@ Public Class SkinBitmaps
                 copy.Add(st, hashtable(tt))
             End If
 
-
+            ' Numbers that no getter pairs keep their picture, as a folder load keeps a picture
+            ' that has no file.
+            For Each i In fwtarget.GetNumbers
+                If Not copy.ContainsKey(i) Then copy.Add(i, GetBitmap(i))
+            Next
+            hashtable = copy
         End If
 
-        firmware = firmware
+        firmware = fwtarget
         RedrawTextColor()
 
     End Sub
@@ -294,6 +299,7 @@ Public Class SkinBitmaps
         imageAttributes = New ImageAttributes()
         imageAttributes.SetColorMatrix(cm, ColorMatrixFlag.[Default], ColorAdjustType.Bitmap)
         gr.DrawImage(imgMusicTxt, New Rectangle(0, 0, 320, 240), 0, 0, 320, 240, GraphicsUnit.Pixel, imageAttributes)
+        imageAttributes.Dispose()
 
         gr.Dispose()
         Return img
@@ -313,6 +319,7 @@ Public Class SkinBitmaps
         imageAttributes = New ImageAttributes()
         imageAttributes.SetColorMatrix(cm, ColorMatrixFlag.[Default], ColorAdjustType.Bitmap)
         gr.DrawImage(imgRadioTxt, New Rectangle(0, 0, 320, 240), 0, 0, 320, 240, GraphicsUnit.Pixel, imageAttributes)
+        imageAttributes.Dispose()
 
         gr.Dispose()
         Return img
@@ -332,6 +339,7 @@ Public Class SkinBitmaps
         imageAttributes = New ImageAttributes()
         imageAttributes.SetColorMatrix(cm, ColorMatrixFlag.[Default], ColorAdjustType.Bitmap)
         gr.DrawImage(imgRecordTxt, New Rectangle(0, 0, 320, 240), 0, 0, 320, 240, GraphicsUnit.Pixel, imageAttributes)
+        imageAttributes.Dispose()
 
         gr.Dispose()
         Return img
@@ -351,6 +359,7 @@ Public Class SkinBitmaps
         imageAttributes = New ImageAttributes()
         imageAttributes.SetColorMatrix(cm, ColorMatrixFlag.[Default], ColorAdjustType.Bitmap)
         gr.DrawImage(imgMenuTxt, New Rectangle(0, 0, 320, 240), 0, 0, 320, 240, GraphicsUnit.Pixel, imageAttributes)
+        imageAttributes.Dispose()
 
         gr.Dispose()
         Return img
@@ -416,10 +425,10 @@ Public Class SkinBitmaps
                 If (File.Exists(folder + IO.Path.DirectorySeparatorChar + filename + extensions(i))) Then Exit For
             Next
             If (i < extensions.Length) Then
-                ' GetBitmap hands back a copy, so the Dispose below acts on that copy. The
-                ' Remove is what lets the following Add succeed.
+                ' The stored bitmap is disposed before it is replaced. The Remove is what lets
+                ' the following Add succeed.
                 If (hashtable.ContainsKey(tobe)) Then
-                    bmpold = GetBitmap(tobe)
+                    bmpold = hashtable(tobe)
                     bmpold.Dispose()
                     hashtable.Remove(tobe)
                 End If
@@ -1033,6 +1042,7 @@ Public Class SkinBitmaps
 
 
         gr.Dispose()
+        brush.Dispose()
         font.Dispose()
         format.Dispose()
     End Sub
@@ -1061,6 +1071,7 @@ Public Class SkinBitmaps
 
 
         gr.Dispose()
+        brush.Dispose()
         font.Dispose()
         format.Dispose()
     End Sub
@@ -1093,6 +1104,7 @@ Public Class SkinBitmaps
         gr.DrawString("269:42:56", font, brush, rect2, format)
 
         gr.Dispose()
+        brush.Dispose()
         font.Dispose()
         format.Dispose()
     End Sub
@@ -1151,6 +1163,7 @@ Public Class SkinBitmaps
         gr.DrawString(">", font, brush, rect, format)
 
         gr.Dispose()
+        brush.Dispose()
         font.Dispose()
         format.Dispose()
     End Sub
@@ -1193,7 +1206,7 @@ Public Class SkinBitmaps
         menubarcycle = 0
         InitBitmaps()
         RedrawTextColoredImages()
-        Draw(True, True, True)
+        If loaded Then Draw(True, True, True)
     End Sub
 
     ''' <summary>
@@ -1219,11 +1232,16 @@ Public Class SkinBitmaps
     ''' recolours that copy, so the skin table itself is untouched.
     ''' </summary>
     Public Sub RedrawTextColoredImages()
+        For Each old As Bitmap In viewtable.Values
+            old.Dispose()
+        Next
         viewtable.Clear()
+        ' Without a loaded skin there is nothing to recolour.
+        If Not loaded Then Exit Sub
         Dim nb As Integer
         Dim bmp As Bitmap
         For Each nb In firmware.GetNumbersTextColored
-            bmp = New Bitmap(GetBitmap(nb))
+            bmp = GetBitmap(nb)
             SetImageToTextColors(bmp)
             viewtable.Add(nb, bmp)
         Next
@@ -1246,6 +1264,7 @@ Public Class SkinBitmaps
             ElseIf (extension.Equals(".bmp")) Then
                 bmp.Save(folder + IO.Path.DirectorySeparatorChar + file + extension, Imaging.ImageFormat.Bmp)
             End If
+            bmp.Dispose()
         Next
     End Sub
 End Class

@@ -83,6 +83,7 @@ Public Class SkinViewer
         RecordPanel.Refresh()
         MenuPanel.Refresh()
         USBPanel.Refresh()
+        BootPanel.Refresh()
     End Sub
 
     Private Sub Panel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MusicPanel.MouseEnter, RadioPanel.MouseEnter, RecordPanel.MouseEnter, USBPanel.MouseEnter, MenuPanel.MouseEnter
@@ -476,11 +477,18 @@ Public Class SkinViewer
             resourcepath = resourceDialog.FileName
             'load the resource object
             Dim filestr As New FileStream(resourceDialog.FileName, FileMode.Open)
-            ' The parsed resource is kept in currentResource because export writes the skin back
-            ' into it. That is why export is enabled only after an import.
-            currentResource = New Resource(filestr)
-            skin.FillFromResource(currentResource)
-            filestr.Close()
+            Try
+                ' The parsed resource is kept in currentResource because export writes the skin
+                ' back into it. That is why export is enabled only after an import.
+                currentResource = New Resource(filestr)
+                skin.FillFromResource(currentResource)
+            Catch ex As Exception
+                ' A file that is not a resource file is reported, as at startup.
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            Finally
+                filestr.Close()
+            End Try
             ' 2 marks a resource load; the checks in this form only test loaded > 0.
             loaded = 2
             folderName = resourceDialog.FileName.Substring(0, resourceDialog.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))

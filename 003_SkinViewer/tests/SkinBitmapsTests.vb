@@ -72,6 +72,26 @@ Public Class SkinBitmapsTests
     End Sub
 
     ''' <summary>
+    ''' A loaded skin moves to the target release's numbers; an empty one just takes the release.
+    ''' </summary>
+    <Fact>
+    Public Sub SetFirmwareCarriesTheSkinToTheTargetRelease()
+        Dim source As String = TempFolder.Create()
+        WritePictures(source, 10, ".png")
+        Dim skin As SkinBitmaps = NewSkin()
+        skin.FillFromFolder(source)
+        Dim release As New Firmware.Firmware10103Dane
+        skin.SetFirmware(release, 1, 2)
+
+        Dim target As String = TempFolder.Create()
+        skin.ExtractImagesToFolder(target, ".png")
+        Assert.Equal(release.GetNumbers.Length, IO.Directory.GetFiles(target).Length)
+        Assert.Equal(ColorOf(firmware.GetImageBackgroundNumber, 10).ToArgb, PixelOf(IO.Path.Combine(target, String.Format("{0:000}", release.GetImageBackgroundNumber) & ".png")))
+
+        NewSkin().SetFirmware(release, 1, 2)
+    End Sub
+
+    ''' <summary>
     ''' A resource file with a one-pixel picture at every index up to the release's highest
     ''' number: the index table (start, length; big-endian), then the entries.
     ''' </summary>
