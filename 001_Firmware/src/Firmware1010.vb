@@ -8,7 +8,7 @@ Public Class Firmware1010
     ''' numbers has 170 slots, and the constructor writes 13+10+73+40+15+15+4 = 170 values. Widening
     ''' a range without raising the bound throws IndexOutOfRangeException.
     ''' </summary>
-    Dim numbers(0 To 169), numbers2(0 To 32) As Integer
+    Dim numbers(0 To 169), numbersTextColored(0 To 32) As Integer
 
     Public Sub New()
         ' i is the next free slot and carries across all the loops. The ranges land one after
@@ -43,23 +43,23 @@ Public Class Firmware1010
             i += 1
         Next
 
-        ' Restarting i at 0 starts the second table. Every value written to numbers2 is also in
-        ' numbers.
+        ' Restarting i at 0 starts the second table. Every value written to numbersTextColored is
+        ' also in numbers.
         i = 0
         For j As Integer = 327 To 327
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 335 To 343
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 355 To 375
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 377 To 378
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
     End Sub
@@ -76,7 +76,7 @@ Public Class Firmware1010
         Return numbers
     End Function
     Public Function GetNumbersTextColored() As Integer() Implements IFirmware.GetNumbersTextColored
-        Return numbers2
+        Return numbersTextColored
     End Function
 
     Public Function GetBootImageNumbers() As Integer() Implements IFirmware.GetBootImageNumbers

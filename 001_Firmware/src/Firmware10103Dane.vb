@@ -8,7 +8,7 @@ Public Class Firmware10103Dane
     ''' numbers has 170 slots, and the constructor writes 13+10+73+40+15+15+4 = 170 values. A longer
     ''' range without a larger bound throws IndexOutOfRangeException.
     ''' </summary>
-    Dim numbers(0 To 169), numbers2(0 To 32) As Integer
+    Dim numbers(0 To 169), numbersTextColored(0 To 32) As Integer
 
     Public Sub New()
         ' i is the next free slot and is shared by every loop, so the ranges are stored back to
@@ -43,23 +43,23 @@ Public Class Firmware10103Dane
             i += 1
         Next
 
-        ' i restarts at 0 for the second table. Each value written to numbers2 also appears in
-        ' numbers.
+        ' i restarts at 0 for the second table. Each value written to numbersTextColored also appears
+        ' in numbers.
         i = 0
         For j As Integer = 328 To 328
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 336 To 344
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 356 To 376
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 378 To 379
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
     End Sub
@@ -74,7 +74,7 @@ Public Class Firmware10103Dane
         Return numbers
     End Function
     Public Function GetNumbersTextColored() As Integer() Implements IFirmware.GetNumbersTextColored
-        Return numbers2
+        Return numbersTextColored
     End Function
 
     ''' <summary>

@@ -8,7 +8,7 @@ Public Class Firmware2001
     ''' numbers has 172 slots, and the constructor writes 13+11+74+40+15+15+4 = 172 values. Widening
     ''' a range without raising the bound throws IndexOutOfRangeException.
     ''' </summary>
-    Dim numbers(0 To 171), numbers2(0 To 32) As Integer
+    Dim numbers(0 To 171), numbersTextColored(0 To 32) As Integer
 
     Public Sub New()
         ' i is the next free slot and carries through all the loops, so the ranges are stored
@@ -44,23 +44,23 @@ Public Class Firmware2001
             i += 1
         Next
 
-        ' Restarting i at 0 fills the second table. Each value written to numbers2 is also in
-        ' numbers.
+        ' Restarting i at 0 fills the second table. Each value written to numbersTextColored is also
+        ' in numbers.
         i = 0
         For j As Integer = 332 To 332
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 340 To 348
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 361 To 381
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 383 To 384
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
     End Sub
@@ -77,7 +77,7 @@ Public Class Firmware2001
         Return numbers
     End Function
     Public Function GetNumbersTextColored() As Integer() Implements IFirmware.GetNumbersTextColored
-        Return numbers2
+        Return numbersTextColored
     End Function
 
     ''' <summary>

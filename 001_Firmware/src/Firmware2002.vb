@@ -8,7 +8,7 @@ Public Class Firmware2002
     ''' numbers has 180 slots, and the constructor writes 13+19+74+40+15+15+4 = 180 values. Any
     ''' longer range needs a larger bound, or an IndexOutOfRangeException is thrown.
     ''' </summary>
-    Dim numbers(0 To 179), numbers2(0 To 32) As Integer
+    Dim numbers(0 To 179), numbersTextColored(0 To 32) As Integer
 
     Public Sub New()
         ' i is the next free slot and is shared by all the loops, so the ranges are laid down back
@@ -45,22 +45,23 @@ Public Class Firmware2002
             i += 1
         Next
 
-        ' i restarts at 0 for the second table. Each value in numbers2 also appears in numbers.
+        ' i restarts at 0 for the second table. Each value in numbersTextColored also appears in
+        ' numbers.
         i = 0
         For j As Integer = 341 To 341
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 349 To 357
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 370 To 390
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
         For j As Integer = 392 To 393
-            numbers2(i) = j
+            numbersTextColored(i) = j
             i += 1
         Next
     End Sub
@@ -77,7 +78,7 @@ Public Class Firmware2002
         Return numbers
     End Function
     Public Function GetNumbersTextColored() As Integer() Implements IFirmware.GetNumbersTextColored
-        Return numbers2
+        Return numbersTextColored
     End Function
 
     ''' <summary>

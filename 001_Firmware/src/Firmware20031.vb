@@ -17,10 +17,10 @@ Public Class Firmware20031
     ''' Every value here is also in numbers: lock, play, repeat, shuffle, speaker, the radio images
     ''' from 377 to 397, then 399 and 400. Image 398 is not included.
     ''' </summary>
-    Private numbers2(32) As Integer
+    Private numbersTextColored(32) As Integer
 
     Public Sub New()
-        ' One counter walks both arrays and is reset before numbers2 is filled.
+        ' One counter walks both arrays and is reset before numbersTextColored is filled.
         Dim count As Integer = 0
 
         For i As Integer = 0 To 12 '0 - 12
@@ -60,25 +60,25 @@ Public Class Firmware20031
             count += 1
         Next
 
-        ' Reset so that numbers2 starts at index 0.
+        ' Reset so that numbersTextColored starts at index 0.
         count = 0
         For i As Integer = 348 To 348 '348
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 356 To 364 '356 - 364
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 377 To 397 '377 - 397
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 399 To 400 '399 - 400
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
     End Sub
@@ -100,7 +100,7 @@ Public Class Firmware20031
     End Function
 
     Public Function GetNumbersTextColored() As Integer() Implements IFirmware.GetNumbersTextColored
-        Return numbers2
+        Return numbersTextColored
     End Function
 
     Public Function GetBootImageNumbers() As Integer() Implements IFirmware.GetBootImageNumbers

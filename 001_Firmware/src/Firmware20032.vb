@@ -17,10 +17,10 @@ Public Class Firmware20032
     ''' Every value here is also in numbers: 348, 356 - 364, 377 - 397, 399 - 400. Image 398 is not
     ''' included.
     ''' </summary>
-    Private numbers2(32) As Integer
+    Private numbersTextColored(32) As Integer
 
     Public Sub New()
-        ' Shared by both fill passes; it is reset before numbers2.
+        ' Shared by both fill passes; it is reset before numbersTextColored.
         Dim count As Integer = 0
 
         For i As Integer = 0 To 12 '0 - 12
@@ -59,25 +59,25 @@ Public Class Firmware20032
             count += 1
         Next
 
-        ' Reset so that numbers2 starts at index 0.
+        ' Reset so that numbersTextColored starts at index 0.
         count = 0
         For i As Integer = 348 To 348 '348
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 356 To 364 '356 - 364
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 377 To 397 '377 - 397
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 399 To 400 '399 - 400
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
     End Sub
@@ -98,7 +98,7 @@ Public Class Firmware20032
     End Function
 
     Public Function GetNumbersTextColored() As Integer() Implements IFirmware.GetNumbersTextColored
-        Return numbers2
+        Return numbersTextColored
     End Function
 
     Public Function GetBootImageNumbers() As Integer() Implements IFirmware.GetBootImageNumbers

@@ -18,10 +18,10 @@ Public Class Firmware20032b
     ''' Every value is also in numbers; each is one above the 2.003.2 set: 349, 357 - 365, 378 -
     ''' 398, 400 - 401.
     ''' </summary>
-    Private numbers2(32) As Integer
+    Private numbersTextColored(32) As Integer
 
     Public Sub New()
-        ' Shared by both fill passes; it is reset before numbers2.
+        ' Shared by both fill passes; it is reset before numbersTextColored.
         Dim count As Integer = 0
 
         For i As Integer = 0 To 12 '0 - 12
@@ -61,24 +61,24 @@ Public Class Firmware20032b
         Next
 
         count = 0
-        ' Reset so that numbers2 starts at index 0.
+        ' Reset so that numbersTextColored starts at index 0.
         For i As Integer = 349 To 349 '349
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 357 To 365 '357 - 365
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 378 To 398 '378 - 398
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
 
         For i As Integer = 400 To 401 '400 - 401
-            numbers2(count) = i
+            numbersTextColored(count) = i
             count += 1
         Next
     End Sub
@@ -99,7 +99,7 @@ Public Class Firmware20032b
     End Function
 
     Public Function GetNumbersTextColored() As Integer() Implements IFirmware.GetNumbersTextColored
-        Return numbers2
+        Return numbersTextColored
     End Function
 
     Public Function GetBootImageNumbers() As Integer() Implements IFirmware.GetBootImageNumbers
