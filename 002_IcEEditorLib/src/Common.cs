@@ -44,7 +44,7 @@ namespace IcE.EditorLib
 				throw new ArgumentOutOfRangeException("字节数组长度不符,要求长度为4,实际长度为" + bytes.Length);
 			// Big-endian: {0,0,1,2} gives 258. The cast to long keeps a first byte of 0x80 or more
 			// from wrapping negative.
-			return (long)bytes[0]*256*256*256 + bytes[1]*256*256 + bytes[2]*256 + (int)bytes[3];
+			return (long)bytes[0]*256*256*256 + bytes[1]*256*256 + bytes[2]*256 + bytes[3];
 		}
 
 		public static byte[] UnicodeString2Bytes(string str)
@@ -68,16 +68,16 @@ namespace IcE.EditorLib
 				return string.Empty;
 			if(bytes.Length%2 != 0)
 				throw new ArgumentException("参数的长度不对,参数长度必须为偶数,实际参数长度为:{0}" + bytes.Length);
-			System.Text.StringBuilder NoeStr = new System.Text.StringBuilder();
+			System.Text.StringBuilder unicodeStr = new System.Text.StringBuilder();
 			char c;
 			for(int i = 0; i < bytes.Length; )
 			{
 				// C# evaluates operands left to right, so the first byte of each pair becomes the
 				// high byte.
 				c = (char)(bytes[i++]*256 + bytes[i++]);
-				NoeStr.Append(c);
+				unicodeStr.Append(c);
 			}
-			return NoeStr.ToString();
+			return unicodeStr.ToString();
 		}
 
 		public static string Bytes2AsciiString(byte[] bytes)
@@ -132,18 +132,18 @@ namespace IcE.EditorLib
 				return false;
 			int LanguageLen = data[1];
 			int firstLangStart = data[4] * 256 + data[5];
-			int RusslianLangStart = data[6]*256+data[7];
+			int secondLangStart = data[6]*256+data[7];
 
 			// The offset table is (LanguageLen+1)*2 bytes long, so each string offset is taken
 			// relative to the end of that table.
 			int firstLangEndIndex = (LanguageLen + 1) * 2 + firstLangStart;
-			int RusslianLangEndIndex = (LanguageLen + 1) * 2 + RusslianLangStart;
+			int secondLangEndIndex = (LanguageLen + 1) * 2 + secondLangStart;
 			// Offsets past the end of the entry cannot belong to a text entry.
-			if(firstLangEndIndex > data.Length || RusslianLangEndIndex > data.Length)
+			if(firstLangEndIndex > data.Length || secondLangEndIndex > data.Length)
 				return false;
 			//如果最后两个字节是0的话，就认为是文本节点
 			if(data[firstLangEndIndex - 2] == 0 && data[firstLangEndIndex-1] == 0
-				&& data[RusslianLangEndIndex - 2] == 0 && data[RusslianLangEndIndex-1] == 0)
+				&& data[secondLangEndIndex - 2] == 0 && data[secondLangEndIndex-1] == 0)
 				return true;
 			return false;
 		}

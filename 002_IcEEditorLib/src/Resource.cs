@@ -22,8 +22,7 @@ namespace IcE.EditorLib
 		{
 			if(stream == null)
 				throw new NullReferenceException("参数对象不能为空!");
-			byte[] resdata;
-			resdata = new byte[stream.Length];
+			byte[] resdata = new byte[stream.Length];
 			// Assumes the whole stream is read in one call and that it is shorter than 2 GB.
 			stream.Read(resdata,0,(int)stream.Length);
 			// Quick format check on fixed zero bytes in the header. A file shorter than 9 bytes
