@@ -60,18 +60,18 @@ Public Class OptionsDialog
 
 
         'load current backgrounds settings
-        Dim backgrounds As String() = skin.getBackgrounds
+        Dim backgrounds As String() = skin.GetBackgrounds
         MusicBgTextBox.Text = backgrounds(0)
         RadioBgTextBox.Text = backgrounds(1)
         RecordBgTextBox.Text = backgrounds(2)
 
         'load current transparancy settings
-        ForegroundTrackBar.Value = CType(settings.fgTransparancy, Integer)
+        ForegroundTrackBar.Value = settings.fgTransparancy
         ForegroundTrackBar.Invalidate()
         ' Set here as well because ValueChanged does not fire when the stored value equals the
         ' designer default of 75.
         ForegroundTextBox.Text = ForegroundTrackBar.Value & "%"
-        TextTrackBar.Value = CType(settings.txtTransparancy, Integer)
+        TextTrackBar.Value = settings.txtTransparancy
         TextTrackBar.Invalidate()
         TextTextBox.Text = TextTrackBar.Value & "%"
 
@@ -104,11 +104,11 @@ Public Class OptionsDialog
         settings.Write()
 
         'notify skin class we changed stuff
-        skin.redrawTextColor()
-        skin.redrawTransparencies()
+        skin.RedrawTextColor()
+        skin.RedrawTransparencies()
 
         'save and notify background changes
-        skin.setBackgrounds(MusicBgTextBox.Text, RadioBgTextBox.Text, RecordBgTextBox.Text)
+        skin.SetBackgrounds(MusicBgTextBox.Text, RadioBgTextBox.Text, RecordBgTextBox.Text)
 
         ' Setting DialogResult lets the caller's ShowDialog report OK after Close.
         Me.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -168,10 +168,10 @@ Public Class SkinBitmaps
     End Sub
     Public Sub SetFirmware(ByVal fwtarget As Firmware.IFirmware, ByVal source As Integer, ByVal target As Integer)
         Dim copy As New Hashtable(200)
-        Dim sb As Integer()
-        Dim tb As Integer()
-        Dim st As Integer
-        Dim tt As Integer
+        Dim sourceNumbers As Integer()
+        Dim targetNumbers As Integer()
+        Dim targetNumber As Integer
+        Dim sourceNumber As Integer
         Dim i As Integer
         Dim fw As Firmware.IFirmware = firmware
 
@@ -185,51 +185,51 @@ Public Class SkinBitmaps
             ' the same index. Both arrays must therefore list the same images in the same
             ' order. A shorter source array throws, and a target number repeated anywhere
             ' makes Add throw.
-            tb = fwtarget.GetBootImageNumbers
-            sb = fw.GetBootImageNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetBootImageNumbers
+            sourceNumbers = fw.GetBootImageNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
             copy.Add(fwtarget.GetImageBackgroundNumber, hashtable(fw.GetImageBackgroundNumber))
-            tb = fwtarget.GetImageBatteryNumbers
-            sb = fw.GetImageBatteryNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetImageBatteryNumbers
+            sourceNumbers = fw.GetImageBatteryNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
             copy.Add(fwtarget.GetImageFolderNumber, hashtable(fw.GetImageFolderNumber))
-            tb = fwtarget.GetImageFrequencyNumbers
-            sb = fw.GetImageFrequencyNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetImageFrequencyNumbers
+            sourceNumbers = fw.GetImageFrequencyNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
             copy.Add(fwtarget.GetImageLockNumber, hashtable(fw.GetImageLockNumber))
-            tb = fwtarget.GetImageMenuSelectBarNumbers
-            sb = fw.GetImageMenuSelectBarNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetImageMenuSelectBarNumbers
+            sourceNumbers = fw.GetImageMenuSelectBarNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
             copy.Add(fwtarget.GetImageMHzNumber, hashtable(fw.GetImageMHzNumber))
             copy.Add(fwtarget.GetImageMicroNumber, hashtable(fw.GetImageMicroNumber))
-            tb = fwtarget.GetImagePlayNumbers
-            sb = fw.GetImagePlayNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetImagePlayNumbers
+            sourceNumbers = fw.GetImagePlayNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
-            tb = fwtarget.GetImageProgressBarNumbers
-            sb = fw.GetImageProgressBarNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetImageProgressBarNumbers
+            sourceNumbers = fw.GetImageProgressBarNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
             copy.Add(fwtarget.GetImageRadioNumber, hashtable(fw.GetImageRadioNumber))
-            tb = fwtarget.GetImageRadioSignalNumbers
-            sb = fw.GetImageRadioSignalNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetImageRadioSignalNumbers
+            sourceNumbers = fw.GetImageRadioSignalNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
-            tb = fwtarget.GetImageRepeatNumbers
-            sb = fw.GetImageRepeatNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetImageRepeatNumbers
+            sourceNumbers = fw.GetImageRepeatNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
             copy.Add(fwtarget.GetImageShuffleNumber, hashtable(fw.GetImageShuffleNumber))
             copy.Add(fwtarget.GetImageSideScrollBarBackgroundNumber, hashtable(fw.GetImageSideScrollBarBackgroundNumber))
@@ -238,33 +238,32 @@ Public Class SkinBitmaps
             copy.Add(fwtarget.GetImageSpeakersNumber, hashtable(fw.GetImageSpeakersNumber))
             copy.Add(fwtarget.GetImageStereoNumber, hashtable(fw.GetImageStereoNumber))
             copy.Add(fwtarget.GetImageTopBarNumber, hashtable(fw.GetImageTopBarNumber))
-            tb = fwtarget.GetImageUSBNumbers
-            sb = fw.GetImageUSBNumbers
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetImageUSBNumbers
+            sourceNumbers = fw.GetImageUSBNumbers
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
 
-            tb = fwtarget.GetMisc
-            sb = fw.GetMisc
-            For i = 0 To tb.Length - 1
-                copy.Add(tb(i), hashtable(sb(i)))
+            targetNumbers = fwtarget.GetMisc
+            sourceNumbers = fw.GetMisc
+            For i = 0 To targetNumbers.Length - 1
+                copy.Add(targetNumbers(i), hashtable(sourceNumbers(i)))
             Next
 
             ' Only values above 2 reach these casts. A value of 3 selects Firmware2001 and
             ' anything higher selects Firmware2002. DirectCast throws if the instance is not
             ' that type.
             If (source > 2 And target > 2) Then
-                ' tt holds the source firmware's number and st holds the target's. The bitmap
-                ' moves from tt to st.
-                tt = If(source = 3, DirectCast(fw, Firmware.Firmware2001).GetImageHourGlass, DirectCast(fw, Firmware.Firmware2002).GetImageHourGlass)
-                st = If(target = 3, DirectCast(fwtarget, Firmware.Firmware2001).GetImageHourGlass, DirectCast(fwtarget, Firmware.Firmware2002).GetImageHourGlass)
-                copy.Add(st, hashtable(tt))
+                ' The bitmap moves from the source firmware's number to the target's.
+                sourceNumber = If(source = 3, DirectCast(fw, Firmware.Firmware2001).GetImageHourGlass, DirectCast(fw, Firmware.Firmware2002).GetImageHourGlass)
+                targetNumber = If(target = 3, DirectCast(fwtarget, Firmware.Firmware2001).GetImageHourGlass, DirectCast(fwtarget, Firmware.Firmware2002).GetImageHourGlass)
+                copy.Add(targetNumber, hashtable(sourceNumber))
             End If
 
             If (source > 2 And target > 2) Then
-                tt = If(source = 3, DirectCast(fw, Firmware.Firmware2001).GetImageEQ, DirectCast(fw, Firmware.Firmware2002).GetImageEQ)
-                st = If(target = 3, DirectCast(fwtarget, Firmware.Firmware2001).GetImageEQ, DirectCast(fwtarget, Firmware.Firmware2002).GetImageEQ)
-                copy.Add(st, hashtable(tt))
+                sourceNumber = If(source = 3, DirectCast(fw, Firmware.Firmware2001).GetImageEQ, DirectCast(fw, Firmware.Firmware2002).GetImageEQ)
+                targetNumber = If(target = 3, DirectCast(fwtarget, Firmware.Firmware2001).GetImageEQ, DirectCast(fwtarget, Firmware.Firmware2002).GetImageEQ)
+                copy.Add(targetNumber, hashtable(sourceNumber))
             End If
 
             ' Numbers that no getter pairs keep their picture, as a folder load keeps a picture
@@ -389,7 +388,7 @@ Public Class SkinBitmaps
             ' / 100 = 1.51, so the last item gives 149 / 1.51 = 98.7, rounded to 99 on
             ' assignment. The + 1 keeps the value under a Maximum of 100 even on the last
             ' item. VB "/" divides in floating point, so the steps are not truncated to zero.
-            progressbar.Value() = i / ((firmware.GetNumbers.Length + 1) / 100)
+            progressbar.Value = i / ((firmware.GetNumbers.Length + 1) / 100)
             i = i + 1
         Next
         ' Set before drawing because every Cycle and Redraw method skips drawing while this is
@@ -407,17 +406,17 @@ Public Class SkinBitmaps
         changedskin = True
     End Sub
     Public Sub FillFromFolder(ByVal folder As String)
-        Dim tobe, i As Integer
+        Dim nb, i As Integer
         Dim filename As String
         Dim bmp, bmpold As Bitmap
         progressbar.Value = 0
         progressbar.Visible = True
         Dim count As Integer = 0
-        For Each tobe In firmware.GetNumbers
+        For Each nb In firmware.GetNumbers
             ' Zero-padded to three digits, so 7 becomes "007" and 1234 stays "1234".
             ' ExtractImagesToFolder uses the same pattern, so an exported folder loads back by
             ' number.
-            filename = String.Format("{0:000}", tobe)
+            filename = String.Format("{0:000}", nb)
             ' The first extension that exists wins, so ".bmp" is preferred over ".png". When
             ' neither exists, the For counter ends at extensions.Length and the previous image
             ' for this number is kept.
@@ -427,22 +426,22 @@ Public Class SkinBitmaps
             If (i < extensions.Length) Then
                 ' The stored bitmap is disposed before it is replaced. The Remove is what lets
                 ' the following Add succeed.
-                If (hashtable.ContainsKey(tobe)) Then
-                    bmpold = hashtable(tobe)
+                If (hashtable.ContainsKey(nb)) Then
+                    bmpold = hashtable(nb)
                     bmpold.Dispose()
-                    hashtable.Remove(tobe)
+                    hashtable.Remove(nb)
                 End If
                 ' Copying into a second Bitmap and disposing the one read from disk releases
                 ' the file. GDI+ keeps a file open for as long as a Bitmap built from its path
                 ' lives.
                 bmp = New Bitmap(folder + IO.Path.DirectorySeparatorChar + filename + extensions(i))
-                hashtable.Add(tobe, New Bitmap(bmp))
+                hashtable.Add(nb, New Bitmap(bmp))
                 bmp.Dispose()
             End If
             count = count + 1
             ' Count is incremented before this line, so the last item gives n / ((n + 1) /
             ' 100). That is still below 100; for n = 150 it is 150 / 1.51 = 99.3.
-            progressbar.Value() = count / ((firmware.GetNumbers.Length + 1) / 100)
+            progressbar.Value = count / ((firmware.GetNumbers.Length + 1) / 100)
         Next
         loaded = True
         RedrawTextColoredImages()
@@ -465,7 +464,7 @@ Public Class SkinBitmaps
             count = count + 1
             ' Same formula as the folder load. The last item reaches n / ((n + 1) / 100),
             ' which stays below 100.
-            progressbar.Value() = count / ((firmware.GetNumbers.Length + 1) / 100)
+            progressbar.Value = count / ((firmware.GetNumbers.Length + 1) / 100)
         Next
         progressbar.Visible = False
         progressbar.Value = 0
@@ -1099,9 +1098,9 @@ Public Class SkinBitmaps
         rect = New Rectangle(16, 220, 72, 14)
         gr.DrawString("00:00:00", font, brush, rect, format)
         ' Right-aligned so the end of the string stays at x = 309 whatever its length.
-        Dim rect2 As Rectangle = New Rectangle(228, 220, 81, 14)
+        rect = New Rectangle(228, 220, 81, 14)
         format.Alignment = StringAlignment.Far
-        gr.DrawString("269:42:56", font, brush, rect2, format)
+        gr.DrawString("269:42:56", font, brush, rect, format)
 
         gr.Dispose()
         brush.Dispose()

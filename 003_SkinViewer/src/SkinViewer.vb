@@ -166,7 +166,7 @@ Public Class SkinViewer
         End If
     End Sub
 
-    Private Sub MènuPanel_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MenuPanel.MouseClick
+    Private Sub MenuPanel_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MenuPanel.MouseClick
         ' The menubar rectangle is tested last. Its rows, Y 72 to 191, lie below every icon
         ' rectangle before it, and X >= 0 lets it start at the panel's left edge.
         If e.Location.X > 7 And e.Location.Y > 5 And e.Location.X < 22 And e.Location.Y < 20 Then
@@ -245,7 +245,7 @@ Public Class SkinViewer
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SkinViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         appSettings = New Settings(Application.StartupPath)
         'load transparencylevels and text colors
         appSettings.Read()
@@ -260,12 +260,11 @@ Public Class SkinViewer
                 language_menu_item = DirectCast(LanguageToolStripMenuItem.DropDownItems.Add(dict.Key), ToolStripMenuItem)
                 ' Every language item shares one handler, which tells them apart by their text.
                 AddHandler language_menu_item.Click, AddressOf Language_Click
-                dict = ien.Current
                 'the next is mandatory as files can be edited
                 If CStr(dict.Value).EndsWith(appSettings.language) Then
                     language_menu_item.Checked = True
                     selected = True
-                    SetLanguage(CStr(CType(ien.Current, DictionaryEntry).Value))
+                    SetLanguage(CStr(dict.Value))
                 End If
             End While
             ' No saved language matched, so the first menu item is checked and the table is
@@ -334,15 +333,15 @@ Public Class SkinViewer
 
                     'deserialize default skin
                     Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-                    Dim default1010 As New FileStream(imageresource, FileMode.Open)
+                    Dim defaultSkinFile As New FileStream(imageresource, FileMode.Open)
                     ' BinaryFormatter does not run the SkinBitmaps constructor, so the
                     ' deserialized skin is handed the same progress bar, settings and firmware
                     ' objects that the constructor in the Else branch receives.
-                    skin = DirectCast(formatter.Deserialize(default1010), SkinBitmaps)
+                    skin = DirectCast(formatter.Deserialize(defaultSkinFile), SkinBitmaps)
                     skin.DeSerialize(StatusProgressBar, appSettings, currentFirmware)
                     loaded = 1
                     SaveImageToolStripMenuItem.Enabled = True
-                    default1010.Dispose()
+                    defaultSkinFile.Dispose()
                     fwDialog.Close()
 
 
@@ -595,7 +594,7 @@ Public Class SkinViewer
         Next
         'change language
         Dim languagePath As String = CStr(languages.Item(sender.ToString))
-        ' Only the file name is stored; Form1_Load matches it against full paths with EndsWith.
+        ' Only the file name is stored; SkinViewer_Load matches it against full paths with EndsWith.
         appSettings.language = languagePath.Substring(languagePath.LastIndexOf("\") + 1)
         appSettings.Write() 'Save the choice
         Call SetLanguage(languagePath)
@@ -659,8 +658,6 @@ Public Class SkinViewer
 
             'get selected firmware version
             imageresource = Nothing
-            Dim old_firmware_nb As Integer
-            old_firmware_nb = firmwarenb
             firmwarenb = fwDialog.GetSelected
             ' A number outside 1 to 7 keeps the previous firmware object and leaves imageresource
             ' Nothing. File.Exists returns False for Nothing, so no skin is reloaded, while
@@ -695,15 +692,15 @@ Public Class SkinViewer
 
                 'deserialize default skin
                 Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-                Dim default1010 As New FileStream(imageresource, FileMode.Open)
-                skin = DirectCast(formatter.Deserialize(default1010), SkinBitmaps)
+                Dim defaultSkinFile As New FileStream(imageresource, FileMode.Open)
+                skin = DirectCast(formatter.Deserialize(defaultSkinFile), SkinBitmaps)
                 skin.DeSerialize(StatusProgressBar, appSettings, currentFirmware)
                 loaded = 1
                 SaveImageToolStripMenuItem.Enabled = True
                 ' The new skin comes from the default file, not from the imported resource, so
                 ' export stays off until another resource is imported.
                 ExportResourceToolStripMenuItem.Enabled = False
-                default1010.Dispose()
+                defaultSkinFile.Dispose()
                 fwDialog.Close()
                 RefreshPanels()
             End If
