@@ -20,10 +20,10 @@ namespace IcE.EditorLib
 		public void FillString()
 		{
 			// Skips the header of (count+1)*2 bytes; for 2 languages the strings start at byte 6.
-			byte[] strs = new byte[this.Length-(langsCount+1)*2];
-			for(int i=0;i<this.Length-(langsCount+1)*2;++i)
+			byte[] strs = new byte[this.Length-this.StrStart];
+			for(int i=0;i<this.Length-this.StrStart;++i)
 			{
-				strs[i] = nodeData[(langsCount+1)*2 + i];
+				strs[i] = nodeData[this.StrStart + i];
 			}
 			string str = Common.Bytes2UnicodeString(strs);
 			// The final '\0' is dropped first so that Split does not return an empty last item.
@@ -41,11 +41,10 @@ namespace IcE.EditorLib
 			string tempstring = string.Join("\0",langs);
 			tempstring += "\0";
 			byte[] tempbytes = Common.UnicodeString2Bytes(tempstring);
-			this.nodeData = new byte[(this.LangsCount + 1)*2 + tempbytes.Length];
-			// StrStart is the same value as (LangsCount+1)*2, so the copy fills exactly tempbytes.
+			this.nodeData = new byte[this.StrStart + tempbytes.Length];
 			for(int i = this.StrStart;i<this.nodeData.Length;++i)
 			{
-				nodeData[i] = tempbytes[i-(this.LangsCount + 1)*2];
+				nodeData[i] = tempbytes[i-this.StrStart];
 			}
 			BuildNodeIndex(LangsStr);
 		}
